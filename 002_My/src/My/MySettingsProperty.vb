@@ -1,0 +1,15 @@
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+        Friend ReadOnly Property Settings() As Global.My.MySettings
+            Get
+                ' Hands out the single shared synchronized instance instead of creating a new one.
+                Return Global.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

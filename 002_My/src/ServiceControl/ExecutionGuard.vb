@@ -1,0 +1,23 @@
+Namespace ServiceControl
+    NotInheritable Class ExecutionGuard
+        ''' <summary>
+        ''' Full path of this assembly file, read once when the class is first used.
+        ''' </summary>
+        Private Shared ReadOnly thePath As String = System.Reflection.Assembly.GetExecutingAssembly().Location
+
+        Private Sub New()
+
+        End Sub
+
+
+        Public Shared Function InstallService() As Boolean
+            Return True
+        End Function
+
+
+        Public Shared Function UninstallService() As Boolean
+            Return True
+        End Function
+
+    End Class
+End Namespace
