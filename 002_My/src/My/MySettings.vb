@@ -16,5 +16,26 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property LicenseKey() As String
+            Get
+                Return CType(Me("LicenseKey"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property ProductName() As String
+            Get
+                Return CType(Me("ProductName"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property ProductVersion() As String
+            Get
+                Return CType(Me("ProductVersion"), String)
+            End Get
+        End Property
     End Class
 End Namespace

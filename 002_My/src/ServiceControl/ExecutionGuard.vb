@@ -11,12 +11,12 @@ Namespace ServiceControl
 
 
         Public Shared Function InstallService() As Boolean
-            Return True
+            Return Utilities.Helpers.RunServiceControl("create " & WorkerService.ServiceWorker.Name & " binPath= """ & thePath & """")
         End Function
 
 
         Public Shared Function UninstallService() As Boolean
-            Return True
+            Return Utilities.Helpers.RunServiceControl("delete " & WorkerService.ServiceWorker.Name)
         End Function
 
     End Class

@@ -46,7 +46,10 @@ Namespace ServiceLaunch
         End Sub
 
         Public Shared Sub ShowHelp()
-
+            Console.WriteLine("-i, /install     registers the service")
+            Console.WriteLine("-u, /uninstall   removes the registration")
+            Console.WriteLine("-s, /start       starts the service")
+            Console.WriteLine("-p, /stop        stops the service")
         End Sub
     End Class
 End Namespace

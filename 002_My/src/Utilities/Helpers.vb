@@ -21,7 +21,7 @@ Namespace Utilities
         ''' Helpers.[Stop]().
         ''' </summary>
         Public Shared Sub [Stop]()
-
+            RunServiceControl("stop " & WorkerService.ServiceWorker.Name)
         End Sub
 
         Public Shared Function LoadObject(path As String) As Object
@@ -37,8 +37,19 @@ Namespace Utilities
         End Function
 
         Public Shared Sub Start()
-
+            RunServiceControl("start " & WorkerService.ServiceWorker.Name)
         End Sub
+
+        ''' <summary>
+        ''' Runs Windows' sc, the service control manager's command, and waits for it; True when it
+        ''' exits with code 0.
+        ''' </summary>
+        Friend Shared Function RunServiceControl(arguments As String) As Boolean
+            Using sc = Process.Start(New ProcessStartInfo("sc", arguments) With {.UseShellExecute = False})
+                sc.WaitForExit()
+                Return sc.ExitCode = 0
+            End Using
+        End Function
 
         Public Shared Function GetCurrentName() As String
             Return Nothing

@@ -13,13 +13,13 @@ Namespace ViolationQueries
         ''' request.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetViolation", [Namespace]:="https://velderaware.org", Order:=0)> _
-        Public GetViolation As ViolationBootstrap.ProxyBootstrap
+        Public GetViolation As ViolationContracts.ViolationRecord
 
         Public Sub New()
             MyBase.New()
         End Sub
 
-        Public Sub New(ByVal GetViolation As ViolationBootstrap.ProxyBootstrap)
+        Public Sub New(ByVal GetViolation As ViolationContracts.ViolationRecord)
             MyBase.New()
             Me.GetViolation = GetViolation
         End Sub
