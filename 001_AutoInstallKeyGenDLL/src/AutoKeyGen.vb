@@ -11,17 +11,17 @@ Public Class AutoKeyGen
         Dim serviceArgument3 As String = ApiArgument3.Value
         Dim serviceArgument4 As String = ApiArgument4.Value
         Dim reservedValue As String = ReservedText.Value
-        Dim oI As New Api(serviceArgument1, serviceArgument2, serviceArgument3, serviceArgument4)
+        Dim client As New Api(serviceArgument1, serviceArgument2, serviceArgument3, serviceArgument4)
 
-        Dim oIk As ApiKeyset
-        Dim oIsk As ApiSureKey
+        Dim keyset As ApiKeyset
+        Dim sureKey As ApiSureKey
 
-        oIk = oI.ReadKeyset(KeysetName.Value)
+        keyset = client.ReadKeyset(KeysetName.Value)
         ' Never assigned, so the key is created with no expiration date.
         Dim expirationDate As System.Nullable(Of Date)
-        oIsk = oI.ReadSureKey(oI.CreateSureKey(oIk.PKKeyset, CustomerName, ViolationLimits, expirationDate, Nothing))
+        sureKey = client.ReadSureKey(client.CreateSureKey(keyset.PKKeyset, CustomerName, ViolationLimits, expirationDate, Nothing))
 
-        Return oIsk.KeyValue
+        Return sureKey.KeyValue
     End Function
 
 
