@@ -14,7 +14,7 @@ Namespace ServiceLaunch
                 'SI EL PARAMETRO EMPIEZA CON "-" O "/"
                 If (args(0)(0) = "-"c) OrElse (args(0)(0) = "/"c) Then
                     'se lo quitamos
-                    Select Case args(0).[Substring](1).ToLower()
+                    Select Case args(0).Substring(1).ToLower()
                         'INSTALAR, EN LA MAQUINA DONDE SE INSTALO EL SERVICIO
                         Case "i", "install"
                             ServiceControl.ExecutionGuard.InstallService()
