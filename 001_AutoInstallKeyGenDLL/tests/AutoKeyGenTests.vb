@@ -1,6 +1,6 @@
 Public Class AutoKeyGenTests
     ''' <summary>
-    ''' K1: this build appends no encrypted block to the DLL, so reading the hidden API arguments
+    ''' This build appends no encrypted block to the DLL, so reading the hidden API arguments
     ''' fails in their type initializer, as AutoKeyGen documents, before any server is asked.
     ''' </summary>
     <Xunit.Fact>

@@ -17,7 +17,7 @@ Public Class ServiceProgramTests
     End Sub
 
     ''' <summary>
-    ''' S1 to S4: each switch leaves the control manager's stand-in as the job says.
+    ''' Each switch registers, starts, stops or removes the service through the control manager's stand-in.
     ''' </summary>
     <Fact>
     Public Sub SwitchesInstallStartStopAndUninstall()
@@ -41,7 +41,7 @@ Public Class ServiceProgramTests
     End Sub
 
     ''' <summary>
-    ''' S5 and S6: the started service reports its record, read from its own App.exe.config and
+    ''' The started service reports its record, read from its own App.exe.config and
     ''' this machine; started again, it finds the record logged and logs nothing new.
     ''' </summary>
     <Fact>
