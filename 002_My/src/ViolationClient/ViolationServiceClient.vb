@@ -11,12 +11,12 @@ Namespace ViolationClient
             MyBase.New()
         End Sub
 
-        Public Function LogViolation(ByVal LogViolation1 As ViolationContracts.ViolationRecord) As ViolationResults.ViolationResult
-            Return MyBase.Channel.LogViolation(New ViolationLogging.LogViolationRequest(LogViolation1)).LogViolationResult
+        Public Function LogViolation(ByVal record As ViolationContracts.ViolationRecord) As ViolationResults.ViolationResult
+            Return MyBase.Channel.LogViolation(New ViolationLogging.LogViolationRequest(record)).LogViolationResult
         End Function
 
-        Public Function GetViolation(ByVal GetViolation1 As ViolationContracts.ViolationRecord) As ViolationResults.ViolationResult
-            Return MyBase.Channel.GetViolation(New ViolationQueries.GetViolationRequest(GetViolation1)).GetViolationResult
+        Public Function GetViolation(ByVal record As ViolationContracts.ViolationRecord) As ViolationResults.ViolationResult
+            Return MyBase.Channel.GetViolation(New ViolationQueries.GetViolationRequest(record)).GetViolationResult
         End Function
     End Class
 End Namespace
